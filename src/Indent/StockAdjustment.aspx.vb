@@ -933,7 +933,7 @@ Partial Public Class Indent_StockAdjustment
 
     Public Function SaveData() As Boolean
         Dim stkAdjBll As New IndentBLL
-        Dim stkAdjDto As New StockAdjustmentDto
+        Dim stockAdjDto As New StockAdjustmentDto
 
 
         Dim expDateStr As String
@@ -1108,18 +1108,18 @@ Partial Public Class Indent_StockAdjustment
                 btnPrint.Visible = True
                 RptrStoreRequestTable.DataSource = _dt
                 RptrStoreRequestTable.DataBind()
-                If Not IsDBNull(_dt(0)("ADJDATE")) Then
-                    div_date.InnerText = _genFun.GetDateString(_dt(0)("ADJDATE"), "dd/MM/yyyy")
+                If Not IsDBNull(_dt.Rows(0)("ADJDATE")) Then
+                    div_date.InnerText = _genFun.GetDateString(_dt.Rows(0)("ADJDATE"), "dd/MM/yyyy")
                 End If
-                If Not IsDBNull(_dt(0)("STC_MHCODE")) Then
-                    dt = New IndentBLL().GetClinic(_dt(0)("STC_MHCODE"))
+                If Not IsDBNull(_dt.Rows(0)("STC_MHCODE")) Then
+                    dt = New IndentBLL().GetClinic(_dt.Rows(0)("STC_MHCODE"))
                     div_hosp.InnerText = IIf(IsDBNull(dt.Rows(0)("Mhc_Desc")), "", dt.Rows(0)("Mhc_Desc"))
                 End If
-                If Not IsDBNull(_dt(0)("USC_NAME")) Then
-                    div_user.InnerText = StrConv(_dt(0)("USC_NAME"), VbStrConv.ProperCase)
+                If Not IsDBNull(_dt.Rows(0)("USC_NAME")) Then
+                    div_user.InnerText = StrConv(_dt.Rows(0)("USC_NAME"), VbStrConv.ProperCase)
                 End If
-                If Not IsDBNull(_dt(0)("OUC_DESC")) Then
-                    div_outlet.InnerText = _dt(0)("OUC_DESC")
+                If Not IsDBNull(_dt.Rows(0)("OUC_DESC")) Then
+                    div_outlet.InnerText = _dt.Rows(0)("OUC_DESC")
                 End If
                 System.Web.UI.ScriptManager.RegisterClientScriptBlock(Me, Me.GetType(), "setalert", "<script language='javascript'>$('#BackButton').show();</script>", False)
                 btnTempSave.Visible = False
