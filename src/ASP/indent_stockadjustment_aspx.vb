@@ -7,6 +7,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Partial Public Class indent_stockadjustment_aspx
         Inherits Global.Indent_StockAdjustment
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These shared fields hold per-type state, so one copy serves every request for this page

@@ -315,9 +315,6 @@ Partial Public Class Indent_StockAdjustment
                     Dim bchqoh As Double = IIf(IsDBNull(_dt.Rows(intIndex)("Itn_Qty")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(intIndex)("Itn_Qty")), invDecimal, , , TriState.False))
 
                     GetBatchList = GetBatchList & "<tr  title='Click on  the row to select Batch' onclick='getItemDetails(this);' >"
-
-
-                    GetBatchList = GetBatchList & "<tr  title='Click on  the row to select Batch' onclick='getItemDetails(this);' >"
                     GetBatchList = GetBatchList & "<td style='text-align:left;width:2%;' >" & intIndex + 1
 
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdnslno' value='" & HtmlText(_dt.Rows(intIndex)("lblSlNo")) & "'/>"
@@ -330,9 +327,7 @@ Partial Public Class Indent_StockAdjustment
 
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdn_Storename' value='" & HtmlText(_dt.Rows(intIndex)("PSC_DESC")) & "'/>"
 
-                    If dayVal = 0 Then
-                        GetBatchList = GetBatchList & "<input type='hidden' id='hdn_Storevalue' value='" & HtmlText(_dt.Rows(intIndex)("PHC_STCODE")) & "'/>"
-                    End If
+                    GetBatchList = GetBatchList & "<input type='hidden' id='hdn_Storevalue' value='" & HtmlText(_dt.Rows(intIndex)("PHC_STCODE")) & "'/>"
 
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdn_itcDoctypeval' value='" & HtmlText(_dt.Rows(intIndex)("itc_doctype")) & "'/>"
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdn_itcdocnoval' value='" & HtmlText(_dt.Rows(intIndex)("itc_docno")) & "'/>"
@@ -386,7 +381,7 @@ Partial Public Class Indent_StockAdjustment
                 GetBatchList = GetBatchList & "  Total Loose Qty : " & _dt.Compute("SUM(itn_loose)", "")
                 GetBatchList = GetBatchList & "</font></strong></td></tr>"
                 GetBatchList = GetBatchList & "</tbody></table>"
-            ElseIf dayVal = 0 Then
+            ElseIf dayVal = 0 AndAlso nillStockDt.Rows.Count > 0 Then
 
 
                 Dim medPurRate212 As Decimal = IIf(IsDBNull(nillStockDt.Rows(0)("medprate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("medprate")), invDecimal, , , TriState.False))
@@ -890,6 +885,41 @@ Partial Public Class Indent_StockAdjustment
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
+    End Sub
+
+    Protected Sub rptNewBatch_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.RepeaterCommandEventArgs) Handles rptNewBatch.ItemCommand
+        Dim cnt As Control = RptrStoreRequestTable.Controls(RptrStoreRequestTable.Controls.Count - 1).Controls(0)
+        Select Case e.CommandName
+            Case "AddRow"
+                CType(cnt.FindControl("txt_batch"), HtmlInputText).Value = CType(e.Item.FindControl("txt_NewBatch"), HtmlInputText).Value.Trim
+                CType(cnt.FindControl("hidnewbatch"), HtmlInputHidden).Value = CType(e.Item.FindControl("txt_NewBatch"), HtmlInputText).Value.Trim
+                CType(cnt.FindControl("txt_qoh"), HtmlInputText).Value = "0"
+                CType(cnt.FindControl("txt_looseQty"), HtmlInputText).Value = "0"
+                CType(cnt.FindControl("txt_phystock"), HtmlInputText).Value = CType(e.Item.FindControl("txt_NewQoh"), HtmlInputText).Value
+                CType(cnt.FindControl("txt_looseqtock"), HtmlInputText).Value = CType(e.Item.FindControl("txt_newLoose"), HtmlInputText).Value
+                CType(cnt.FindControl("hidnewexpiry"), HtmlInputHidden).Value = CType(e.Item.FindControl("txt_NewExpiryDate"), HtmlInputText).Value
+                CType(cnt.FindControl("hidPurtype"), HtmlInputHidden).Value = CType(e.Item.FindControl("cmbPurType"), HtmlSelect).Value
+                CType(cnt.FindControl("hidnewpurrate"), HtmlInputHidden).Value = CType(e.Item.FindControl("txt_NewPurrate"), HtmlInputText).Value
+                CType(cnt.FindControl("hidMrptype"), HtmlInputHidden).Value = CType(e.Item.FindControl("cmbMrpType"), HtmlSelect).Value
+                CType(cnt.FindControl("hidnewOrgMrp"), HtmlInputHidden).Value = CType(e.Item.FindControl("txt_originalMrp"), HtmlInputText).Value
+                CType(cnt.FindControl("hidnewmrp"), HtmlInputHidden).Value = CType(e.Item.FindControl("txt_NewMrp"), HtmlInputText).Value
+                CType(cnt.FindControl("txtTax"), HtmlInputText).Value = CType(e.Item.FindControl("txtNewBatchTax"), HtmlInputText).Value
+                CType(cnt.FindControl("htditemtxcode"), HtmlInputHidden).Value = CType(e.Item.FindControl("hidNewTxCode"), HtmlInputHidden).Value
+                CType(cnt.FindControl("hidnewsupplier"), HtmlInputHidden).Value = CType(e.Item.FindControl("hidNewSupCode"), HtmlInputHidden).Value
+                CType(cnt.FindControl("txt_Store"), HtmlInputText).Value = CType(e.Item.FindControl("txt_NewStore"), HtmlInputText).Value
+                CType(cnt.FindControl("hidStoreCode"), HtmlInputHidden).Value = CType(e.Item.FindControl("hidNewStoreCode"), HtmlInputHidden).Value
+                CType(cnt.FindControl("hidstrip"), HtmlInputHidden).Value = CType(e.Item.FindControl("hidnewstrip"), HtmlInputHidden).Value
+                CType(cnt.FindControl("hidpack"), HtmlInputHidden).Value = CType(e.Item.FindControl("hidnewpack"), HtmlInputHidden).Value
+                CType(cnt.FindControl("hidFooterdoctype"), HtmlInputHidden).Value = ""
+                CType(cnt.FindControl("hidFooterdocno"), HtmlInputHidden).Value = ""
+                CType(cnt.FindControl("hidFooteritcslno"), HtmlInputHidden).Value = ""
+                CType(cnt.FindControl("hdnItcNew"), HtmlInputHidden).Value = "N"
+            Case "ClearTxt"
+                For Each field As Control In e.Item.Controls
+                    If TypeOf field Is HtmlInputControl Then CType(field, HtmlInputControl).Value = ""
+                Next
+        End Select
+        _genFun.RunScript(Me, "ResetRepeater();", False)
     End Sub
 
 #Region "Save Button Click Event"

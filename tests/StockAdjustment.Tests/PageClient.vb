@@ -35,8 +35,8 @@ Public Class PageClient
 
     Public Shared Function Query(sql As String, ParamArray values() As Object) As DataTable
         Using connection As New NpgsqlConnection("Host=127.0.0.1;Database=stockadj;Username=stockadj;Password=stockadj"), command As New NpgsqlCommand(sql, connection)
-            For Each value In values
-                command.Parameters.Add(New NpgsqlParameter With {.Value = value})
+            For Each item In values
+                command.Parameters.Add(New NpgsqlParameter With {.Value = item})
             Next
             connection.Open()
             Dim table As New DataTable
@@ -77,21 +77,59 @@ Public Class PageClient
         Return Post(PagePath, form)
     End Function
 
-    ''' <summary>The form's name of a control, given its ID or the end of its name ("txt_Item", "ctl01$hidBatch").</summary>
-    Public Function FieldName(idOrEnd As String) As String
+    ''' <summary>
+    ''' The form's name of a control, given its ID or the end of its name ("txt_Item", "ctl01$hidBatch"):
+    ''' the last such control on the page, in the repeater "within" when one is named.
+    ''' </summary>
+    Public Function FieldName(idOrEnd As String, Optional within As String = "") As String
         If Fields.ContainsKey(idOrEnd) Then Return idOrEnd
-        Dim found = Regex.Matches(Html, "name=""([^""]*\$" & Regex.Escape(idOrEnd) & ")""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value).Distinct().ToList()
+        Dim found = Regex.Matches(Html, "name=""(" & within & "[^""]*\$" & Regex.Escape(idOrEnd) & ")""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value).Distinct().ToList()
         If found.Count = 0 Then Return idOrEnd
         Return found.Last()
     End Function
 
+    ''' <summary>The entry row's field of that ID (the grid's footer).</summary>
+    Public Function Entry(id As String) As String
+        Return FieldName(id, "RptrStoreRequestTable")
+    End Function
+
+    ''' <summary>The entry row as the page's script fills it when a batch row of BindBatch is chosen.</summary>
+    Public Function ChooseBatch(itemCode As String, batch As String, Optional days As Integer = 0) As Dictionary(Of String, String)
+        Dim list = CallMethod("BindBatch", "{""itemCode"":""" & itemCode & """,""dayVal"":" & days & "}")
+        Dim row = list.Split("onclick='getItemDetails(this);'").First(Function(part) part.Contains("id='hdn_batch' value='" & batch & "'"))
+        Dim hidden = Regex.Matches(row, "id='([^']*)' value='([^']*)'").Cast(Of Match)().ToDictionary(Function(m) m.Groups(1).Value, Function(m) WebUtility.HtmlDecode(m.Groups(2).Value))
+        Dim map As New Dictionary(Of String, String) From {
+            {"txt_ItemAlias", itemCode}, {"txt_Item", "hdn_itc_Desc"}, {"hdnFooterMedCode", "hdn_it_code"}, {"txt_batch", "hdn_batch"}, {"hidnewbatch", "hdn_batch"},
+            {"txt_qoh", "hdn_qoh"}, {"txt_looseQty", "hdn_itnLooseqty"}, {"txt_Store", "hdn_Storename"}, {"hidStoreCode", "hdn_Storevalue"},
+            {"hidFooterdoctype", "hdn_itcDoctypeval"}, {"hidFooterdocno", "hdn_itcdocnoval"}, {"hidFooteritcslno", "hdn_itcSlno"}, {"hidDocdt", "hdn_itdDocdt"},
+            {"hidnewexpiry", "hdnexpdate"}, {"hidnewpurrate", "hdnpurrate"}, {"hidnewmrp", "hdnmrp"}, {"hidnewOrgMrp", "hdnmrp"}, {"hidPurtype", "hdn_purtype"},
+            {"hidMrptype", "hdn_mrptype"}, {"hidstrip", "hdn_strip"}, {"hidpack", "hdn_pack"}, {"hidnewsupplier", "hdnsupcode"}, {"htditemtxcode", "hdntxcodeval"},
+            {"txtTax", "hdntxdescval"}, {"hdnItcNew", "hdnITC_NEW"}, {"hdnFooterITNQOH", "hdnITN_QOH"}, {"hdnFooterITNLQOH", "hdnITN_LOSSE"}}
+        Dim found As String = Nothing
+        Return map.ToDictionary(Function(m) Entry(m.Key), Function(m) If(hidden.TryGetValue(m.Value, found), found, m.Value))
+    End Function
+
+    ''' <summary>Chooses the batch, enters the counted stock and adds the line (the entry row's Add).</summary>
+    Public Function AddLine(itemCode As String, batch As String, physical As String, Optional loose As String = "", Optional remarks As String = "") As PageClient
+        Dim entryRow = ChooseBatch(itemCode, batch)
+        entryRow(Entry("txt_phystock")) = physical
+        entryRow(Entry("txt_looseqtock")) = loose
+        entryRow(Entry("txt_Remarks")) = remarks
+        Return PostBack(entryRow, Entry("StoreReqImagebtnAdd"))
+    End Function
+
+    ''' <summary>The grid lines' values of the hidden field with that ID, in line order.</summary>
+    Public Function Lines(id As String) As List(Of String)
+        Return Fields.Where(Function(f) f.Key.StartsWith("RptrStoreRequestTable$") AndAlso f.Key.EndsWith("$" & id)).Select(Function(f) f.Value).ToList()
+    End Function
+
     ''' <summary>Calls a page method as the page's script does and returns its answer ("d").</summary>
     Public Function CallMethod(method As String, json As String) As String
-        Dim content As New StringContent(json, Text.Encoding.UTF8, "application/json")
+        Dim content As New StringContent(json, System.Text.Encoding.UTF8, "application/json")
         Dim answer = _http.PostAsync(PagePath & "/" & method, content).Result
         Dim body = answer.Content.ReadAsStringAsync().Result
         Assert.True(answer.IsSuccessStatusCode, body)
-        Return Text.Json.JsonDocument.Parse(body).RootElement.GetProperty("d").ToString()
+        Return System.Text.Json.JsonDocument.Parse(body).RootElement.GetProperty("d").ToString()
     End Function
 
     Private Function Post(url As String, form As Dictionary(Of String, String)) As PageClient

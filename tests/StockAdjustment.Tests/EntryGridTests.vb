@@ -1,0 +1,111 @@
+''' <summary>Jobs 5, 6 and 7: the entry grid's lines (add, new batch, edit, delete, clear).</summary>
+Public Class EntryGridTests
+
+    Private Shared Function ShowsError(page As PageClient, message As String) As Boolean
+        Return page.Html.Contains("ShowError('Warning','" & message & "')")
+    End Function
+
+    <Fact>
+    Public Sub AddPutsTheLineInTheGridAsExcessOrShortage()
+        Dim page = New PageClient().SignIn("U1", "OP1").Open()
+        page.AddLine("IT001", "P1001", "110", "", "found more")
+        page.AddLine("IT001", "P1002", "35")
+
+        Assert.Equal({"P1001", "P1002"}, page.Lines("hidBatch"))
+        Assert.Equal({"E", "S"}, page.Lines("hidtype"))
+        Assert.Equal({"110", "35"}, page.Lines("hidPhystock"))
+        Assert.Equal({"100", "40"}, page.Lines("hidQoh"))
+        Assert.Equal({"found more", ""}, page.Lines("hidRemarks"))
+        Assert.Equal({"O", "O"}, page.Lines("hidItcNew"))
+    End Sub
+
+    <Fact>
+    Public Sub AddRefusesWithItsMessage()
+        Dim page = New PageClient().SignIn("U1", "OP1").Open()
+        Dim entryRow = page.ChooseBatch("IT001", "P1001")
+        entryRow(page.Entry("txt_phystock")) = "90"
+
+        Dim noItem As New Dictionary(Of String, String)(entryRow)
+        noItem(page.Entry("hdnFooterMedCode")) = ""
+        Assert.True(ShowsError(page.PostBack(noItem, page.Entry("StoreReqImagebtnAdd")), "Please select any item"))
+
+        Dim noBatch As New Dictionary(Of String, String)(entryRow)
+        noBatch(page.Entry("txt_batch")) = ""
+        Assert.True(ShowsError(page.PostBack(noBatch, page.Entry("StoreReqImagebtnAdd")), "Please select a batch"))
+
+        Dim noQuantity As New Dictionary(Of String, String)(entryRow)
+        noQuantity(page.Entry("txt_phystock")) = ""
+        Assert.True(ShowsError(page.PostBack(noQuantity, page.Entry("StoreReqImagebtnAdd")), "Please enter quantity"))
+
+        Dim sameAsQoh As New Dictionary(Of String, String)(entryRow)
+        sameAsQoh(page.Entry("txt_phystock")) = "100"
+        Assert.True(ShowsError(page.PostBack(sameAsQoh, page.Entry("StoreReqImagebtnAdd")), "Physical qty cannot be equal to QOH"))
+
+        Dim aboveBreakQty As New Dictionary(Of String, String)(entryRow)
+        aboveBreakQty(page.Entry("txt_looseqtock")) = "11"
+        Assert.True(ShowsError(page.PostBack(aboveBreakQty, page.Entry("StoreReqImagebtnAdd")), "Loose qty must less that breakable qty"))
+
+        Dim noStore As New Dictionary(Of String, String)(entryRow)
+        noStore(page.Entry("txt_Store")) = ""
+        Assert.True(ShowsError(page.PostBack(noStore, page.Entry("StoreReqImagebtnAdd")), " Please select any store"))
+
+        Dim notBreakable = page.ChooseBatch("IT002", "C2001")
+        notBreakable(page.Entry("txt_phystock")) = "20"
+        notBreakable(page.Entry("txt_looseqtock")) = "2"
+        Assert.True(ShowsError(page.PostBack(notBreakable, page.Entry("StoreReqImagebtnAdd")), "Item is not breakable"))
+        Assert.Empty(page.Lines("hidBatch"))
+
+        page.AddLine("IT001", "P1001", "90")
+        Assert.True(ShowsError(page.AddLine("IT001", "P1001", "95"), "Request already added"))
+        Assert.Equal({"90"}, page.Lines("hidPhystock"))
+    End Sub
+
+    <Fact>
+    Public Sub NewBatchFillsTheEntryRowThenAddPutsItInTheGrid()
+        Dim page = New PageClient().SignIn("U1", "OP1").Open()
+        Dim dialog As New Dictionary(Of String, String) From {
+            {page.Entry("hdnFooterMedCode"), "IT006"}, {page.Entry("txt_Item"), "INSULIN GLARGINE PEN"}, {page.Entry("txt_ItemAlias"), "IT006"},
+            {page.FieldName("txt_NewBatch", "rptNewBatch"), "N6001"}, {page.FieldName("txt_NewQoh", "rptNewBatch"), "25"},
+            {page.FieldName("txt_NewExpiryDate", "rptNewBatch"), "31/12/2028"}, {page.FieldName("cmbPurType", "rptNewBatch"), "N"},
+            {page.FieldName("txt_NewPurrate", "rptNewBatch"), "410.5"}, {page.FieldName("cmbMrpType", "rptNewBatch"), "N"},
+            {page.FieldName("txt_originalMrp", "rptNewBatch"), "520"}, {page.FieldName("txt_NewMrp", "rptNewBatch"), "520"},
+            {page.FieldName("hidNewTxCode", "rptNewBatch"), "TX1"}, {page.FieldName("txtNewBatchTax", "rptNewBatch"), "GST 12%"},
+            {page.FieldName("hidNewSupCode", "rptNewBatch"), "SU1"}, {page.FieldName("txt_NewSupplier", "rptNewBatch"), "MEDLINE DISTRIBUTORS"},
+            {page.FieldName("hidNewStoreCode", "rptNewBatch"), "ST1"}, {page.FieldName("txt_NewStore", "rptNewBatch"), "Main Store"}}
+        page.PostBack(dialog, page.FieldName("NewBatchImagebtnAdd", "rptNewBatch"))
+
+        Assert.Equal("N6001", page.Value(page.Entry("txt_batch")))
+        Assert.Equal("N", page.Value(page.Entry("hdnItcNew")))
+        Assert.Equal("ST1", page.Value(page.Entry("hidStoreCode")))
+        Assert.Equal("31/12/2028", page.Value(page.Entry("hidnewexpiry")))
+
+        page.PostBack(New Dictionary(Of String, String), page.Entry("StoreReqImagebtnAdd"))
+        Assert.Equal({"N6001"}, page.Lines("hidBatch"))
+        Assert.Equal({"N"}, page.Lines("hidItcNew"))
+        Assert.Equal({"E"}, page.Lines("hidtype"))
+        Assert.Equal({"Main Store"}, page.Lines("hidStore"))
+
+        page.PostBack(New Dictionary(Of String, String), page.FieldName("NewBatchImagebtnClear", "rptNewBatch"))
+        Assert.Equal("", page.Value(page.FieldName("txt_NewBatch", "rptNewBatch")))
+    End Sub
+
+    <Fact>
+    Public Sub EditDeleteAndClear()
+        Dim page = New PageClient().SignIn("U1", "OP1").Open()
+        page.AddLine("IT003", "A3001", "70", "2")
+        page.AddLine("IT003", "A3002", "25")
+
+        page.PostBack(New Dictionary(Of String, String), "RptrStoreRequestTable$ctl02$DietListingimgEdit")
+        Assert.Equal("A3002", page.Value(page.Entry("txt_batch")))
+        Assert.Equal("25", page.Value(page.Entry("txt_phystock")))
+
+        page.PostBack(New Dictionary(Of String, String), page.Entry("StoreReqImagebtnClear"))
+        Assert.Equal("", page.Value(page.Entry("txt_batch")))
+        Assert.Equal("", page.Value(page.Entry("txt_phystock")))
+
+        page.PostBack(New Dictionary(Of String, String), "RptrStoreRequestTable$ctl01$DietListingimgDelete")
+        Assert.Equal({"A3002"}, page.Lines("hidBatch"))
+        Assert.Contains(">" & vbCrLf & "                                                1" & vbCrLf, page.Html)
+    End Sub
+
+End Class
