@@ -27,5 +27,9 @@ sleep 1
 nohup fastcgi-mono-server4 /applications=/:"$top/src" /socket=tcp:127.0.0.1:$fastcgi > "$run/fastcgi.log" 2>&1 &
 sed -e "s|@RUN@|$run|g; s|@SITE@|$top/src|g; s|@PORT@|$port|g; s|@FASTCGI@|$fastcgi|g" build/nginx.conf > "$run/nginx.conf"
 nginx -c "$run/nginx.conf"
-until curl -s -o /dev/null "http://127.0.0.1:$port/SignIn.aspx"; do sleep 1; done
+for try in $(seq 60); do
+    curl -sf -o /dev/null "http://127.0.0.1:$port/SignIn.aspx" && break
+    [ "$try" = 60 ] && { cat "$run/fastcgi.log"; exit 1; }
+    sleep 1
+done
 echo "Stock Adjustment: http://127.0.0.1:$port/SignIn.aspx (then /Indent/StockAdjustment.aspx)"
