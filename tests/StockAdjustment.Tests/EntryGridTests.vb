@@ -25,29 +25,13 @@ Public Class EntryGridTests
         Dim entryRow = page.ChooseBatch("IT001", "P1001")
         entryRow(page.Entry("txt_phystock")) = "90"
 
-        Dim noItem As New Dictionary(Of String, String)(entryRow)
-        noItem(page.Entry("hdnFooterMedCode")) = ""
-        Assert.True(ShowsError(page.PostBack(noItem, page.Entry("StoreReqImagebtnAdd")), "Please select any item"))
-
-        Dim noBatch As New Dictionary(Of String, String)(entryRow)
-        noBatch(page.Entry("txt_batch")) = ""
-        Assert.True(ShowsError(page.PostBack(noBatch, page.Entry("StoreReqImagebtnAdd")), "Please select a batch"))
-
-        Dim noQuantity As New Dictionary(Of String, String)(entryRow)
-        noQuantity(page.Entry("txt_phystock")) = ""
-        Assert.True(ShowsError(page.PostBack(noQuantity, page.Entry("StoreReqImagebtnAdd")), "Please enter quantity"))
-
-        Dim sameAsQoh As New Dictionary(Of String, String)(entryRow)
-        sameAsQoh(page.Entry("txt_phystock")) = "100"
-        Assert.True(ShowsError(page.PostBack(sameAsQoh, page.Entry("StoreReqImagebtnAdd")), "Physical qty cannot be equal to QOH"))
-
-        Dim aboveBreakQty As New Dictionary(Of String, String)(entryRow)
-        aboveBreakQty(page.Entry("txt_looseqtock")) = "11"
-        Assert.True(ShowsError(page.PostBack(aboveBreakQty, page.Entry("StoreReqImagebtnAdd")), "Loose qty must less that breakable qty"))
-
-        Dim noStore As New Dictionary(Of String, String)(entryRow)
-        noStore(page.Entry("txt_Store")) = ""
-        Assert.True(ShowsError(page.PostBack(noStore, page.Entry("StoreReqImagebtnAdd")), " Please select any store"))
+        For Each refusal In {("hdnFooterMedCode", "", "Please select any item"), ("txt_batch", "", "Please select a batch"),
+                             ("txt_phystock", "", "Please enter quantity"), ("txt_phystock", "100", "Physical qty cannot be equal to QOH"),
+                             ("txt_looseqtock", "11", "Loose qty must less that breakable qty"), ("txt_Store", "", " Please select any store")}
+            Dim changed As New Dictionary(Of String, String)(entryRow)
+            changed(page.Entry(refusal.Item1)) = refusal.Item2
+            Assert.True(ShowsError(page.PostBack(changed, page.Entry("StoreReqImagebtnAdd")), refusal.Item3), refusal.Item3)
+        Next
 
         Dim notBreakable = page.ChooseBatch("IT002", "C2001")
         notBreakable(page.Entry("txt_phystock")) = "20"

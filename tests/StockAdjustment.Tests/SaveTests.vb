@@ -55,6 +55,23 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub FailingSaveKeepsNothing()
+        Dim page = New PageClient().SignIn("U1", "OP1").Open()
+        page.AddLine("IT005", "T5002", "33")
+        page.AddLine("IT005", "T5003", "10")
+        PageClient.Execute("UPDATE batch_stock SET phc_batch = 'T5003-GONE' WHERE phc_batch = 'T5003'")
+        Try
+            SaveButton(page)
+        Finally
+            PageClient.Execute("UPDATE batch_stock SET phc_batch = 'T5003' WHERE phc_batch = 'T5003-GONE'")
+        End Try
+
+        Assert.Contains("ShowError('Error','Error cannot save')", page.Html)
+        Assert.Equal("30/0", Stock("T5002"))
+        Assert.Equal(0L, CLng(PageClient.Query("SELECT count(*) FROM stock_adjustment WHERE stc_batch = 'T5002'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub EmptyGridIsNotSaved()
         Dim page = SaveButton(New PageClient().SignIn("U1", "OP1").Open())
         Assert.Contains("ShowError('Warning','Add any item ')", page.Html)
