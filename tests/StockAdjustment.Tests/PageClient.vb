@@ -146,8 +146,8 @@ Public Class PageClient
             If name <> "" AndAlso type <> "submit" AndAlso type <> "image" AndAlso type <> "button" Then Fields(name) = WebUtility.HtmlDecode(Attribute(tag.Value, "value"))
         Next
         For Each tag As Match In Regex.Matches(Html, "<select\b[^>]*name=""([^""]+)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
-            Dim selected = Regex.Match(tag.Groups(2).Value, "<option[^>]*selected[^>]*value=""([^""]*)""|<option[^>]*value=""([^""]*)""")
-            Fields(tag.Groups(1).Value) = selected.Groups(1).Value & selected.Groups(2).Value
+            Dim selected = Regex.Match(tag.Groups(2).Value, "<option[^>]*selected[^>]*>")
+            Fields(tag.Groups(1).Value) = Attribute(If(selected.Success, selected.Value, Regex.Match(tag.Groups(2).Value, "<option[^>]*>").Value), "value")
         Next
         Return Me
     End Function
