@@ -254,10 +254,7 @@ Namespace Cylaza.Mediware.CAS.Core
                 " b.PHN_PRATE AS purrate, b.PHN_MRP AS mrp, b.PHN_ORGMRP AS orgMrp, b.PHC_SUCODE AS supplier," &
                 " a.STC_NEW AS ItcNew, b.PHN_STRIP AS itnstrip, b.PHN_PACK AS itnpack, b.PHC_PURTYPE AS purtype," &
                 " b.PHC_MRPTYPE AS mrptype, b.PHC_TXCODE AS txcode, t.TXC_DESC AS tax," &
-                " (SELECT COALESCE(SUM(x.PHN_QTY), 0) FROM batch_stock x JOIN store y ON y.PS_CODE = x.PHC_STCODE" &
-                "   WHERE x.PHC_ITCODE = a.STC_ITCODE AND y.PSC_OUCODE = a.STC_OUCODE) AS ITN_QOH," &
-                " (SELECT COALESCE(SUM(x.PHN_LOOSE), 0) FROM batch_stock x JOIN store y ON y.PS_CODE = x.PHC_STCODE" &
-                "   WHERE x.PHC_ITCODE = a.STC_ITCODE AND y.PSC_OUCODE = a.STC_OUCODE) AS ITN_LQOH," &
+                " tot.qty AS ITN_QOH, tot.loose AS ITN_LQOH," &
                 " a.STD_DATE AS ADJDATE, a.STC_MHCODE, u.USC_NAME, o.OUC_DESC" &
                 " FROM stock_adjustment a" &
                 " JOIN item i ON i.IT_CODE = a.STC_ITCODE" &
@@ -268,6 +265,9 @@ Namespace Cylaza.Mediware.CAS.Core
                 " LEFT JOIN tax t ON t.TX_CODE = b.PHC_TXCODE" &
                 " LEFT JOIN app_user u ON u.US_CODE = a.STC_USCODE" &
                 " LEFT JOIN outlet o ON o.OU_CODE = a.STC_OUCODE" &
+                " CROSS JOIN LATERAL (SELECT COALESCE(SUM(x.PHN_QTY), 0) AS qty, COALESCE(SUM(x.PHN_LOOSE), 0) AS loose" &
+                "   FROM batch_stock x JOIN store y ON y.PS_CODE = x.PHC_STCODE" &
+                "   WHERE x.PHC_ITCODE = a.STC_ITCODE AND y.PSC_OUCODE = a.STC_OUCODE) tot" &
                 " WHERE a.ST_SLNO = @number ORDER BY a.STN_LINENO",
                 DbHelper.Param("number", AdjustmentNumber(adjNo)))
         End Function
