@@ -1244,7 +1244,7 @@ Partial Public Class Indent_StockAdjustment
                 txtTDate.Focus()
             End If
             PenActive.RunScript(Me, "ChagePageView();", False)
-            GetStockAdjHistory()
+            If txtFDate.Value <> "" AndAlso txtTDate.Value <> "" Then GetStockAdjHistory()
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try

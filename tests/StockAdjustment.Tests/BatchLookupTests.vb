@@ -6,6 +6,7 @@ Public Class BatchLookupTests
         Dim html = New PageClient().SignIn("U1", "OP1").CallMethod("BindBatch", "{""itemCode"":""IT001"",""dayVal"":0}")
 
         Assert.Equal(2, Regex.Matches(html, "id='hdn_batch' value='([^']*)'").Count)
+        Assert.Equal(2, Regex.Matches(html, "<tr  title='Click on  the row to select Batch'").Count)
         Assert.Contains("id='hdn_batch' value='P1001'", html)
         Assert.Contains("id='hdn_batch' value='P1002'", html)
         Assert.DoesNotContain("P1005", html) ' the other outlet's batch

@@ -23,12 +23,13 @@ Public Class PreviousAdjustmentTests
         Search(page, "cefs")
         Assert.Contains("CEFIXIME SYRUP 50ML", page.Html)
         Assert.Contains("ChagePageView();", page.Html)
+        Search(page, "cefs", "")
+        Assert.Contains("ShowError('Warning','Enter From Date')", page.Html)
+        Assert.Contains("CEFIXIME SYRUP 50ML", page.Html) ' no search ran: the listed adjustments stay
         Search(page, "PARA")
         Assert.DoesNotContain("CEFIXIME SYRUP 50ML", page.Html)
         page.PostBack(New Dictionary(Of String, String) From {{"txtFDate", Date.Today.AddDays(1).ToString("dd/MM/yyyy")}, {"txtTDate", Date.Today.AddDays(2).ToString("dd/MM/yyyy")}, {"txtAlias", ""}, {"txtItem", "cefixime"}}, "PendingSearch")
         Assert.DoesNotContain("CEFIXIME SYRUP 50ML", page.Html)
-        Search(page, "", "")
-        Assert.Contains("ShowError('Warning','Enter From Date')", page.Html)
     End Sub
 
     <Fact>
