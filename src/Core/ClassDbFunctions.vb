@@ -1,5 +1,3 @@
-Imports System.Globalization
-
 Namespace Cylaza.Mediware.CAS.Core
 
     Public Class ClassDbFunctions
@@ -7,7 +5,7 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' <summary>Checks a dd/MM/yyyy date: returns "" when it is valid, else why not (also left in errmsg).</summary>
         Public Function Datevalid(ByVal value As String, ByRef errmsg As String) As String
             Dim result As Date
-            If Not Date.TryParseExact(("" & value).Trim, "dd/MM/yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, result) Then
+            If Not New GenFunction().ConvertToDate(value, result, "dd/MM/yyyy") Then
                 errmsg = "Invalid date " & value
             End If
             Return errmsg
