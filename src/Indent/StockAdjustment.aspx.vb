@@ -127,7 +127,6 @@ Partial Public Class Indent_StockAdjustment
         btnTempSave.Visible = True
         BtnCancel.Visible = False
         btnPrint.Visible = False
-        Dim accessViewMode As Boolean
         Dim IndentBLL As New IndentBLL
 
         div_date.InnerText = DateTime.Now.ToString("dd/MM/yyyy ", System.Globalization.CultureInfo.InvariantCulture)
@@ -272,17 +271,17 @@ Partial Public Class Indent_StockAdjustment
                 GetBatchList = GetBatchList & "<tfoot>"
                 GetBatchList = GetBatchList & "<tr title='Click  for adding a new Batch' onclick='NewBatch(this);' >"
                 GetBatchList = GetBatchList & "<td  colspan='7' align='center' style='cursor:pointer' runat='server'><strong><b><font size='3'>New Batch</font></b></strong>"
-                Dim medPurRate21 As Decimal = IIf(IsDBNull(_dt.Rows(0)("medprate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(0)("medprate")), invDecimal, , , TriState.False))
-                Dim medMrp22 As Decimal = IIf(IsDBNull(_dt.Rows(0)("medMrp")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(0)("medMrp")), invDecimal, , , TriState.False))
-                Dim medQty23 As Double = IIf(IsDBNull(_dt.Rows(0)("meditnqty")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(0)("meditnqty")), invDecimal, , , TriState.False))
+                Dim medPurRate As Decimal = IIf(IsDBNull(_dt.Rows(0)("medprate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(0)("medprate")), invDecimal, , , TriState.False))
+                Dim medMrp As Decimal = IIf(IsDBNull(_dt.Rows(0)("medMrp")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(0)("medMrp")), invDecimal, , , TriState.False))
+                Dim medQty As Double = IIf(IsDBNull(_dt.Rows(0)("meditnqty")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(0)("meditnqty")), invDecimal, , , TriState.False))
 
-                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedmrp' value='" & medMrp22 & "'/>"
+                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedmrp' value='" & medMrp & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmedmrptype' value='" & HtmlText(_dt.Rows(0)("medmrptype")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmedpurtype' value='" & HtmlText(_dt.Rows(0)("medpurtype")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmeditnstrip' value='" & HtmlText(_dt.Rows(0)("meditnstrip")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmeditnpack' value='" & HtmlText(_dt.Rows(0)("meditnpack")) & "'/>"
-                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmeditnqty' value='" & medQty23 & "'/>"
-                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedpurrate' value='" & medPurRate21 & "'/>"
+                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmeditnqty' value='" & medQty & "'/>"
+                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedpurrate' value='" & medPurRate & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedtxcode' value='" & HtmlText(_dt.Rows(0)("MedtxCode")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedtxdesc' value='" & HtmlText(_dt.Rows(0)("MedTax")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdnITN_QOH' value='" & HtmlText(IIf(IsDBNull(_dt.Rows(0)("ITN_QOH")), 0, _dt.Rows(0)("ITN_QOH"))) & "'/>"
@@ -310,7 +309,7 @@ Partial Public Class Indent_StockAdjustment
                 For intIndex = 0 To _dt.Rows.Count - 1
 
 
-                    Dim bchrate22 As Decimal = IIf(IsDBNull(_dt.Rows(intIndex)("Itn_Prate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(intIndex)("Itn_Prate")), invDecimal, , , TriState.False))
+                    Dim bchrate As Decimal = IIf(IsDBNull(_dt.Rows(intIndex)("Itn_Prate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(intIndex)("Itn_Prate")), invDecimal, , , TriState.False))
                     Dim bchmrp As Decimal = IIf(IsDBNull(_dt.Rows(intIndex)("Itn_Mrp")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(intIndex)("Itn_Mrp")), invDecimal, , , TriState.False))
                     Dim bchqoh As Double = IIf(IsDBNull(_dt.Rows(intIndex)("Itn_Qty")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(_dt.Rows(intIndex)("Itn_Qty")), invDecimal, , , TriState.False))
 
@@ -339,7 +338,7 @@ Partial Public Class Indent_StockAdjustment
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdn_strip' value='" & HtmlText(_dt.Rows(intIndex)("itn_strip")) & "'/>"
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdn_pack' value='" & HtmlText(_dt.Rows(intIndex)("itn_pack")) & "'/>"
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdnexpdate' value='" & HtmlText(_dt.Rows(intIndex)("Itd_Expdate")) & "'/>"
-                    GetBatchList = GetBatchList & "<input type='hidden' id='hdnpurrate' value='" & bchrate22 & "'/>"
+                    GetBatchList = GetBatchList & "<input type='hidden' id='hdnpurrate' value='" & bchrate & "'/>"
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdnmrp' value='" & bchmrp & "'/>"
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdnsupcode' value='" & HtmlText(_dt.Rows(intIndex)("Su_Code")) & "'/>"
                     GetBatchList = GetBatchList & "<input type='hidden' id='hdntxcodeval' value='" & HtmlText(_dt.Rows(intIndex)("Tx_Code")) & "'/>"
@@ -364,7 +363,7 @@ Partial Public Class Indent_StockAdjustment
                     GetBatchList = GetBatchList & "<td style='text-align:right;width:10%;' >" & HtmlText(IIf(IsDBNull(_dt.Rows(intIndex)("Itn_Qty")), 0, _dt.Rows(intIndex)("Itn_Qty"))) & " </td>"
                     GetBatchList = GetBatchList & "<td style='text-align:right;width:10%;' >" & HtmlText(IIf(IsDBNull(_dt.Rows(intIndex)("itn_loose")), 0, _dt.Rows(intIndex)("itn_loose"))) & " </td>"
                     If purRateRights Then
-                        GetBatchList = GetBatchList & "<td style='text-align:right;width:10%;' >" & bchrate22 & " </td>"
+                        GetBatchList = GetBatchList & "<td style='text-align:right;width:10%;' >" & bchrate & " </td>"
                     End If
                     GetBatchList = GetBatchList & "<td style='text-align:right;width:10%;' >" & bchmrp & " </td>"
 
@@ -384,21 +383,21 @@ Partial Public Class Indent_StockAdjustment
             ElseIf dayVal = 0 AndAlso nillStockDt.Rows.Count > 0 Then
 
 
-                Dim medPurRate212 As Decimal = IIf(IsDBNull(nillStockDt.Rows(0)("medprate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("medprate")), invDecimal, , , TriState.False))
-                Dim medMrp222 As Decimal = IIf(IsDBNull(nillStockDt.Rows(0)("medMrp")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("medMrp")), invDecimal, , , TriState.False))
-                Dim medQty231 As Double = IIf(IsDBNull(nillStockDt.Rows(0)("meditnqty")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("meditnqty")), invDecimal, , , TriState.False))
+                Dim medPurRate As Decimal = IIf(IsDBNull(nillStockDt.Rows(0)("medprate")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("medprate")), invDecimal, , , TriState.False))
+                Dim medMrp As Decimal = IIf(IsDBNull(nillStockDt.Rows(0)("medMrp")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("medMrp")), invDecimal, , , TriState.False))
+                Dim medQty As Double = IIf(IsDBNull(nillStockDt.Rows(0)("meditnqty")), FormatNumber(0, Convert.ToInt32(invDecimal), , , TriState.False), FormatNumber(CDbl(nillStockDt.Rows(0)("meditnqty")), invDecimal, , , TriState.False))
 
                 GetBatchList = "    <table width='100%' height='10px'  style='cursor:pointer'  border='0' cellspacing='0' cellpadding='4' class='tablestyle' id='tblIpList' >"
                 GetBatchList = GetBatchList & "<tfoot>"
                 GetBatchList = GetBatchList & "<tr title='Click  for adding a new Batch' onclick='NewBatch(this);' >"
                 GetBatchList = GetBatchList & "<td  colspan='7' align='center' runat='server'><strong><b><font size='3'>New Batch</font></b></strong>"
-                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedmrp' value='" & medMrp222 & "'/>"
+                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedmrp' value='" & medMrp & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmedmrptype' value='" & HtmlText(nillStockDt.Rows(0)("medmrptype")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmedpurtype' value='" & HtmlText(nillStockDt.Rows(0)("medpurtype")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmeditnstrip' value='" & HtmlText(nillStockDt.Rows(0)("meditnstrip")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdmeditnpack' value='" & HtmlText(nillStockDt.Rows(0)("meditnpack")) & "'/>"
-                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmeditnqty' value='" & medQty231 & "'/>"
-                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedpurrate' value='" & medPurRate212 & "'/>"
+                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmeditnqty' value='" & medQty & "'/>"
+                GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedpurrate' value='" & medPurRate & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedtxcode' value='" & HtmlText(nillStockDt.Rows(0)("MedtxCode")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdnmedtxdesc' value='" & HtmlText(nillStockDt.Rows(0)("MedTax")) & "'/>"
                 GetBatchList = GetBatchList & "<input type='hidden' id='hdnBreakable' value='" & HtmlText(nillStockDt.Rows(0)("ITC_BREAKABLE")) & "'/>"
@@ -607,7 +606,7 @@ Partial Public Class Indent_StockAdjustment
                                 _genFun.RunScript(Me, "ShowError('Warning','Error in expiry date')", False)
                                 Exit Sub
                             Else
-                                row("expirydate") = (New GenFunction).GetDateString(itemlogTime, "dd/MM/yyyy")
+                                row("expirydate") = _genFun.GetDateString(itemlogTime, "dd/MM/yyyy")
                             End If
                         End If
 
@@ -617,7 +616,7 @@ Partial Public Class Indent_StockAdjustment
                                 _genFun.RunScript(Me, "ShowError('Warning','Error in doc date..')", False)
                                 Exit Sub
                             Else
-                                row("docdt") = (New GenFunction).GetDateString(logTime, "dd/MM/yyyy")
+                                row("docdt") = _genFun.GetDateString(logTime, "dd/MM/yyyy")
                             End If
                         End If
 
@@ -689,7 +688,7 @@ Partial Public Class Indent_StockAdjustment
                             _genFun.RunScript(Me, "ShowError('Warning','Error in expiry date')", False)
                             Exit Sub
                         Else
-                            row("expirydate") = (New GenFunction).GetDateString(itemlogTime, "dd/MM/yyyy")
+                            row("expirydate") = _genFun.GetDateString(itemlogTime, "dd/MM/yyyy")
                         End If
                     End If
 
@@ -699,7 +698,7 @@ Partial Public Class Indent_StockAdjustment
                             _genFun.RunScript(Me, "ShowError('Warning','Error in doc date..')", False)
                             Exit Sub
                         Else
-                            row("docdt") = (New GenFunction).GetDateString(logTime, "dd/MM/yyyy")
+                            row("docdt") = _genFun.GetDateString(logTime, "dd/MM/yyyy")
                         End If
                     End If
 
@@ -768,7 +767,7 @@ Partial Public Class Indent_StockAdjustment
                                     _genFun.RunScript(Me, "ShowError('Warning','Error in expiry date..')", False)
                                     Exit Sub
                                 Else
-                                    CType(cnt1.FindControl("hidnewexpiry"), HtmlInputHidden).Value = (New GenFunction).GetDateString(itemlogTime, "dd/MM/yyyy")
+                                    CType(cnt1.FindControl("hidnewexpiry"), HtmlInputHidden).Value = _genFun.GetDateString(itemlogTime, "dd/MM/yyyy")
                                 End If
                             End If
                             docdate = CType(RptrStoreRequestTable.Items(i).FindControl("hiddocdt"), HtmlInputHidden).Value.Trim
@@ -777,7 +776,7 @@ Partial Public Class Indent_StockAdjustment
                                     _genFun.RunScript(Me, "ShowError('Warning','Error in doc date')", False)
                                     Exit Sub
                                 Else
-                                    CType(cnt1.FindControl("hidDocdt"), HtmlInputHidden).Value = (New GenFunction).GetDateString(logTime, "dd/MM/yyyy")
+                                    CType(cnt1.FindControl("hidDocdt"), HtmlInputHidden).Value = _genFun.GetDateString(logTime, "dd/MM/yyyy")
                                 End If
                             End If
 
@@ -878,8 +877,6 @@ Partial Public Class Indent_StockAdjustment
 
 
             _genFun.RunScript(Me, "ResetRepeater()", False)
-            If RptrStoreRequestTable.Items.Count > 0 Then
-            End If
             _genFun.RunScript(Me, "$('#RptrStoreRequestTable_txt_MedList').focus();", False)
             _genFun.RunScript(Me, "ReqTypeCheck();", False)
         Catch ex As Exception
@@ -968,8 +965,6 @@ Partial Public Class Indent_StockAdjustment
 
         Dim expDateStr As String
         Dim purDateStr As String
-        Dim _Docdt As Date
-        Dim _Expirydt As Date
         Try
             For Sno As Integer = 0 To RptrStoreRequestTable.Items.Count - 1
 
@@ -1175,7 +1170,6 @@ Partial Public Class Indent_StockAdjustment
 
 
     Protected Sub BackButton_ServerClick(sender As Object, e As EventArgs) Handles BackButton.ServerClick
-        Dim _genFun As New GenFunction
         txtAlias.Value = ""
         txtItem.Value = ""
         GetStockAdjHistory()
@@ -1189,7 +1183,7 @@ Partial Public Class Indent_StockAdjustment
     End Sub
 
     Public Function Delete() As Boolean
-        Delete = CType(New IndentBLL().CancelStockAdj(hdnSerial.Value, ""), Boolean)
+        Delete = New IndentBLL().CancelStockAdj(hdnSerial.Value, "")
     End Function
 
     Protected Sub btndelete_Click(sender As Object, e As EventArgs) Handles btndelete.Click
@@ -1198,8 +1192,7 @@ Partial Public Class Indent_StockAdjustment
     Protected Sub MsgButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MsgButton.Click
 
         If hdnActionState.Value = "CancelMasterEntry" Then
-            Dim retresult = New Object
-            retresult = New IndentBLL().CancelStockAdj(hdnSerial.Value, hdnDeleteReason.Value)
+            Dim retresult As Object = New IndentBLL().CancelStockAdj(hdnSerial.Value, hdnDeleteReason.Value)
             If TypeOf retresult Is Boolean Then
                 If retresult Then
                     _genFun.RunScript(Me, "ShowError('Info','Cancelled successfully ')", False)
@@ -1229,11 +1222,7 @@ Partial Public Class Indent_StockAdjustment
 
     Protected Sub PendingSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PendingSearch.Click
 
-        Dim _genFun As New GenFunction
         Try
-
-
-            Dim PenActive As New GenFunction
 
             If txtFDate.Value = "" Then
                 _genFun.RunScript(Me, "ShowError('Warning','Enter From Date')", False)
@@ -1243,7 +1232,7 @@ Partial Public Class Indent_StockAdjustment
                 _genFun.RunScript(Me, "ShowError('Warning','Enter To Date')", False)
                 txtTDate.Focus()
             End If
-            PenActive.RunScript(Me, "ChagePageView();", False)
+            _genFun.RunScript(Me, "ChagePageView();", False)
             If txtFDate.Value <> "" AndAlso txtTDate.Value <> "" Then GetStockAdjHistory()
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
