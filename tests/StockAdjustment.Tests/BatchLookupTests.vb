@@ -1,4 +1,4 @@
-''' <summary>Jobs 3 and 4: an item's batches (BindBatch) and its nil-stock batches (BindNillBatchSearch, then BindBatch with days).</summary>
+''' <summary>An item's batches (BindBatch) and its nil-stock batches (BindNillBatchSearch, then BindBatch with days).</summary>
 Public Class BatchLookupTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 5, 6 and 7: the entry grid's lines (add, new batch, edit, delete, clear).</summary>
+''' <summary>The entry grid's lines (add, new batch, edit, delete, clear).</summary>
 Public Class EntryGridTests
 
     Private Shared Function ShowsError(page As PageClient, message As String) As Boolean

@@ -1,4 +1,4 @@
-''' <summary>Jobs 2, 9, 10, 11 and 12: searching, viewing, cancelling, printing previous adjustments, and Back.</summary>
+''' <summary>Searching, viewing, cancelling, printing previous adjustments, and Back.</summary>
 Public Class PreviousAdjustmentTests
 
     Private Shared Function Saved(page As PageClient, item As String, batch As String, physical As String) As String

@@ -1,4 +1,4 @@
-''' <summary>Job 8: the monthly-process check, then Save.</summary>
+''' <summary>The monthly-process check, then Save.</summary>
 Public Class SaveTests
 
     Private Shared Function Stock(batch As String) As String
